@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-<System.ComponentModel.ToolboxBitmapAttribute(GetType(EvvotroPlugOption), "EvvotroPlugOption.ToolboxBitmap"), System.Runtime.InteropServices.ProgIdAttribute("EvvotroPlugOption_NET.EvvotroPlugOption")> Public Class EvvotroPlugOption
+<System.Drawing.ToolboxBitmapAttribute(GetType(EvvotroPlugOption), "EvvotroPlugOption.ToolboxBitmap"), System.Runtime.InteropServices.ProgIdAttribute("EvvotroPlugOption_NET.EvvotroPlugOption")> Public Class EvvotroPlugOption
 	Inherits System.Windows.Forms.UserControl
 
     Private m_Visible As Boolean
