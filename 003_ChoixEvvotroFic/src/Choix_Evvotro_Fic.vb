@@ -241,9 +241,9 @@ Public Class Choix_Evvotro_Fic
             End If
         End If
 
-        ' Same rule for ".EVVOTRO" (4 characters): "a.evvotro" is kept, ".evvotro" becomes ".evvotro.EVVOTRO".
+        ' Same rule for ".EVVOTRO" (8 characters): "a.evvotro" is kept, ".evvotro" becomes ".evvotro.EVVOTRO".
         If UCase(m_FilterOutFile).EndsWith(".EVVOTRO") Then
-            If Len(FicOrig2) > 4 Then
+            If Len(FicOrig2) > 8 Then
                 If Not UCase(FicOrig2).EndsWith(".EVVOTRO") Then
                     FicOrig2 = FicOrig2 + ".EVVOTRO"
                 End If
