@@ -208,10 +208,10 @@ Public Class Choix_Evvotro_Fic
 
         ' Splits the typed path so the folder and the file name can be checked apart. Example:
         ' "C:\Out\x.evvotro" gives Chemin "C:\Out\" and FicOrig2 "x.evvotro".
-        Dim TabSaisie As String() = Split(Me.Text1.Text, "\")
+        Dim TabSaisie As String() = Split(Me.Text1.Text, System.IO.Path.DirectorySeparatorChar)
         Chemin = vbNullString
         For APos = 0 To (UBound(TabSaisie) - 1)
-            Chemin = Chemin + TabSaisie(APos) + "\"
+            Chemin = Chemin + TabSaisie(APos) + System.IO.Path.DirectorySeparatorChar
         Next
         ' After the loop APos equals UBound, so this is the last segment. With no "\" in the text,
         ' Chemin stays empty and Directory.Exists rejects it.

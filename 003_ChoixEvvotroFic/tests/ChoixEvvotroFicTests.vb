@@ -63,9 +63,9 @@ Public Class ChoixEvvotroFicTests
         Clique("_Picture2_0", "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
     End Sub
 
-    ' The path as typed on the Windows host, with "\".
+    ' The path as typed, the way the system writes it.
     Private Function Tape(ByVal Nom As String) As String
-        Tape = Dossier.Replace("/", "\") & "\" & Nom
+        Tape = Dossier & Path.DirectorySeparatorChar & Nom
     End Function
 
     <Fact>
@@ -110,7 +110,10 @@ Public Class ChoixEvvotroFicTests
 
     <Fact>
     Public Sub Launch_RaisesTheEventWithTheCompletedNames()
-        Lance(Tape("sortie"))
+        ' A name picked in the save dialog, then OK.
+        NomFichier = Tape("sortie")
+        Clique("SaveFile", "OnClick", EventArgs.Empty)
+        Clique("_Picture2_0", "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Choix.CheckMaj = 1
         Lance(Tape("sortie2.evvotro"), Tape("ref.evvotro"))
         Assert.Equal({Tape("sortie.EVVOTRO"), Tape("sortie2.evvotro") & "|" & Tape("ref.evvotro")}, Recus)
@@ -133,7 +136,7 @@ Public Class ChoixEvvotroFicTests
 
     <Fact>
     Public Sub Launch_WrongFolderOrNoName_ShowsItsMessageAndRaisesNothing()
-        Lance(Tape("absent\x.evvotro"))
+        Lance(Tape(Path.Combine("absent", "x.evvotro")))
         Lance(Tape(""))
         Assert.Equal({"Chemin incorrect", "Fichier incorrect"}, Vus)
         Assert.Empty(Recus)
