@@ -43,6 +43,7 @@ Public Class RenbeNia
         Dim DebutLigne1 As Object
         Dim DebutCle As Object
         Dim finligne As Integer
+        Dim FinRubrique As Integer
 
 
         lectureINI = Nothing
@@ -62,9 +63,11 @@ Public Class RenbeNia
         DebutLigne1 = DebutLigne1 + Len(R_rubrique) + 2
 
 
-        R_cle = Clef + "="
+        ' --> la clef commence une ligne de la rubrique, avant la rubrique suivante
+        R_cle = vbLf + Clef + "="
 
-        DebutCle = InStr(DebutLigne1, CFG_CONFIG, R_cle)
+        FinRubrique = InStr(DebutLigne1 - 1, CFG_CONFIG + vbLf + "[", vbLf + "[")
+        DebutCle = InStr(DebutLigne1 - 1, Strings.Left(CFG_CONFIG, FinRubrique), R_cle)
         If DebutCle <> 0 Then
 
             DebutCle = DebutCle + Len(R_cle)
@@ -107,6 +110,7 @@ Public Class RenbeNia
         Dim R_cle As String
         Dim dim_clef As Integer
         Dim Debut_clef As Integer
+        Dim Fin_rubrique As Integer
 
         Dim Chaine As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString
         Dim bTraite As Boolean
@@ -125,9 +129,12 @@ Public Class RenbeNia
 
             Debut_clef = InStr(1, CFG_CONFIG, R_rubrique) + Len(R_rubrique) + 2
 
-            If InStr(Debut_clef, CFG_CONFIG, R_cle) <> 0 Then
+            ' --> la clef commence une ligne de la rubrique, avant la rubrique suivante
+            Fin_rubrique = InStr(Debut_clef - 1, CFG_CONFIG + vbLf + "[", vbLf + "[")
 
-                Debut_clef = InStr(Debut_clef, CFG_CONFIG, R_cle) + Len(R_cle)
+            If InStr(Debut_clef - 1, Strings.Left(CFG_CONFIG, Fin_rubrique), vbLf + R_cle) <> 0 Then
+
+                Debut_clef = InStr(Debut_clef - 1, CFG_CONFIG, vbLf + R_cle) + Len(R_cle) + 1
                 dim_clef = InStr(Debut_clef, CFG_CONFIG, vbCr)
 
                 CFG_CONFIG = Strings.Left(CFG_CONFIG, Debut_clef - 1) + Param + Mid(CFG_CONFIG, dim_clef)

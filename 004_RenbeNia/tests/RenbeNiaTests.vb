@@ -74,6 +74,14 @@ Public Class RenbeNiaTests
     End Sub
 
     <Fact>
+    Public Sub KeyInALongerKeyOrALaterSection_IsNotTheKey()
+        Dim Ini As RenbeNia.RenbeNia = Ouvre("[CONFIG]" & vbCrLf & "MaxA=9" & vbCrLf & "[AUTRE]" & vbCrLf & "B=8" & vbCrLf)
+        Assert.Equal(1S, Ini.GetIntegerIniValue("A", 1))
+        Ini.PutStringIniValue("B", "deux")
+        Assert.Equal({"[CONFIG]", "MaxA=9", "A=1", "B=deux", "[AUTRE]", "B=8"}, Lignes())
+    End Sub
+
+    <Fact>
     Public Sub FileWithoutConfig_GetsTheSection()
         Ouvre("[AUTRE]" & vbCrLf & "X=9" & vbCrLf).PutIntegerIniValue("A", 1)
         Assert.Equal({"[AUTRE]", "X=9", "[CONFIG]", "A=1"}, Lignes())
