@@ -205,6 +205,7 @@ Public Class Choix_Evvotro_Fic
         Dim APos As Short
         Dim NumFic As Short
         Dim Reponse As MsgBoxResult
+        Dim Existant As Boolean
 
         ' Splits the typed path so the folder and the file name can be checked apart. Example:
         ' "C:\Out\x.evvotro" gives Chemin "C:\Out\" and FicOrig2 "x.evvotro".
@@ -256,20 +257,21 @@ Public Class Choix_Evvotro_Fic
 
         ' The save dialog does not prompt (OverwritePrompt is False) and the name can be typed, so
         ' the overwrite question is asked here.
-        If System.IO.File.Exists(Text1.Text) Then
+        Existant = System.IO.File.Exists(Text1.Text)
+        If Existant Then
             Reponse = MsgBox(m_FichierExistant, MsgBoxStyle.Information + MsgBoxStyle.YesNo, m_Titre)
             If Reponse = MsgBoxResult.No Then
                 Exit Sub
             End If
         End If
 
-        ' Write probe: opening for output creates or empties the file, then Kill deletes it. A
-        ' file the user agreed to overwrite is already gone when the host is notified.
+        ' Write probe: opening for append creates the file or keeps its content, and only a file
+        ' the probe created is deleted, so an existing one (maybe the update's reference) is left whole.
         On Error GoTo LabError
         NumFic = FreeFile()
-        FileOpen(NumFic, Text1.Text, OpenMode.Output)
+        FileOpen(NumFic, Text1.Text, OpenMode.Append)
         FileClose(NumFic)
-        Kill(Text1.Text)
+        If Not Existant Then Kill(Text1.Text)
         On Error GoTo 0
 
         If Check1.CheckState = System.Windows.Forms.CheckState.Unchecked Then
@@ -345,8 +347,9 @@ LabError:
         _Picture2_1.Location = Position
         _Picture2_1.Visible = False
         _Picture2_2.Location = Position
-        ' Every resize shows _Picture2_2 until the next text or check change recalculates.
+        ' The images are placed again, then shown as the filled fields call for.
         _Picture2_2.Visible = True
+        VerifEtatTextes()
         Line1.Width = Me.Width + 63
 
     End Sub

@@ -153,6 +153,15 @@ Public Class ChoixEvvotroFicTests
     End Sub
 
     <Fact>
+    Public Sub Launch_UpdateOfItselfAnsweredYes_KeepsTheReferenceForTheHost()
+        File.WriteAllText(Tape("ref.EVVOTRO"), "[FTE")
+        Choix.CheckMaj = 1
+        Lance(Tape("ref.EVVOTRO"), Tape("ref.EVVOTRO"))
+        Assert.Equal({Tape("ref.EVVOTRO") & "|" & Tape("ref.EVVOTRO")}, Recus)
+        Assert.Equal("[FTE", File.ReadAllText(Tape("ref.EVVOTRO")))
+    End Sub
+
+    <Fact>
     Public Sub OkPicture_ShowsOnlyWhenTheNeededFieldsAreFilled()
         Dim Ok As Control = Choix.Controls("_Picture2_0")
         Choix.Controls("Text1").Text = "a"
@@ -160,6 +169,7 @@ Public Class ChoixEvvotroFicTests
         Choix.CheckMaj = 1
         Assert.False(Ok.Visible)
         Choix.Controls("Text2").Text = "b"
+        Choix.Width = 700
         Assert.True(Ok.Visible)
         Choix.Controls("Text1").Text = ""
         Assert.False(Ok.Visible)
