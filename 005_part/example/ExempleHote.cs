@@ -52,7 +52,7 @@ internal static unsafe class ExempleHote
 			Module1.End_EVVOTRO_File(Writer);
 		}
 
-		Module1.OnCompress(Fichier, Compresse);
+		Console.WriteLine("OnCompress(" + Fichier + ", " + Compresse + ") = " + Module1.OnCompress(Fichier, Compresse));
 		foreach (string Nom in new[] { Fichier, Compresse, Path.Combine(Args[0], "absent.evvotro") })
 		{
 			Console.WriteLine("TestFichierEvvotro(" + Nom + ") = " + Module1.TestFichierEvvotro(Nom));

@@ -471,48 +471,55 @@ internal unsafe partial class Module1
 		WriteLineTofile("}", EvvotroWriter);
 	}
 
-	internal static void OnCompress(string NameIn, string NameOut)
+	/// <summary>
+	/// Returns 1 after writing the compressed file, and 0 when the input can't be read whole or
+	/// any step throws; every file it opens is closed either way.
+	/// </summary>
+	internal static int OnCompress(string NameIn, string NameOut)
 	{
 		try
 		{
 			byte[] TabIn;
 
-			var FileIn = new FileStream(NameIn, FileMode.Open, FileAccess.Read, FileShare.Read);
+			using var FileIn = new FileStream(NameIn, FileMode.Open, FileAccess.Read, FileShare.Read);
 
 			// The whole input is read into one buffer, so its length must fit in an int.
 			TabIn = new byte[(int)(FileIn.Length)];
 
-			// If the read is short, the method returns without creating the output file.
+			// If the read is short, the method returns 0 without creating the output file.
 			if ((FileIn.Read(TabIn, 0, TabIn.Length) != TabIn.Length))
 			{
 				FileIn.Close();
-				return;
+				return 0;
 			}
 
 			FileIn.Close();
 
 			// The gzip trailer is written only when the stream is closed, and closing it also
 			// closes the output file.
-			var Compressed = new GZipStream(new FileStream(NameOut, FileMode.Create), CompressionMode.Compress, false);
+			using var Compressed = new GZipStream(new FileStream(NameOut, FileMode.Create), CompressionMode.Compress, false);
 
 			Compressed.Write(TabIn, 0, TabIn.Length);
 			Compressed.Close();
+
+			return 1;
 		}
 
 		catch (System.Exception)
 		{
+			return 0;
 		}
 	}
 
 	/// <summary>
 	/// Returns 1 after writing the decompressed file, and 0 when the input is not compressed or any
-	/// step throws.
+	/// step throws; every file it opens is closed either way.
 	/// </summary>
 	internal static int OnDecompress(string NameIn, string NameOut)
 	{
 		try
 		{
-			var FileIn = new FileStream(NameIn, FileMode.Open);
+			using var FileIn = new FileStream(NameIn, FileMode.Open);
 
 			byte[] Valinit = new byte[4];
 
@@ -531,7 +538,7 @@ internal unsafe partial class Module1
 				return 0;
 			}
 
-			var Compressed = new GZipStream(FileIn, CompressionMode.Decompress);
+			using var Compressed = new GZipStream(FileIn, CompressionMode.Decompress);
 
 			byte[] Temp = new byte[4];
 
@@ -565,7 +572,7 @@ internal unsafe partial class Module1
 				iok += Lu;
 			}
 
-			var FileOut = new FileStream(NameOut, FileMode.Create);
+			using var FileOut = new FileStream(NameOut, FileMode.Create);
 
 			FileOut.Write(AllVal, 0, LengthVal);
 
