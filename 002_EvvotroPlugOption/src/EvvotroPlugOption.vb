@@ -121,5 +121,8 @@ Imports VB = Microsoft.VisualBasic
         ' host reads it through LangueCourante.
         m_LangueCourante = OptionFrm.FrmLangueCourante 'Get new language setting
 
+        ' A form shown with ShowDialog is not disposed when it closes.
+        OptionFrm.Dispose()
+
     End Sub
 End Class

@@ -9,8 +9,9 @@ Public Class EvvotroPlugOptionTests
     Private Dialogue As Form
     Private EntreeInitiale As Integer
 
-    ' Opens the dialog; a timer chooses the entry (-1 for none) and clicks the button, as a user would.
-    Private Sub Affiche(ByVal LangueCourante As Short, ByVal Entree As Integer, ByVal Bouton As String)
+    ' Opens the dialog; a timer chooses the entry (-1 for none), runs Lit while the dialog is open, and
+    ' clicks the button, as a user would.
+    Private Sub Affiche(ByVal LangueCourante As Short, ByVal Entree As Integer, ByVal Bouton As String, Optional ByVal Lit As Action = Nothing)
         Options.ComboLangue = "Français|English|Deutsch|Italiano|Español|Português"
         Options.LangueCourante = LangueCourante
         Dim Minuteur As New Timer With {.Interval = 50}
@@ -21,6 +22,7 @@ Public Class EvvotroPlugOptionTests
                                       Dim Choix As ComboBox = CType(Dialogue.Controls("ChoixLangue"), ComboBox)
                                       EntreeInitiale = Choix.SelectedIndex
                                       If Entree >= 0 Then Choix.SelectedIndex = Entree
+                                      If Lit IsNot Nothing Then Lit()
                                       CType(Dialogue.Controls(Bouton), Button).PerformClick()
                                   End Sub
         Minuteur.Start()
@@ -58,15 +60,20 @@ Public Class EvvotroPlugOptionTests
         Options.PlugPart = "Pièce"
         Options.BoutonOk = "Valider"
         Options.BoutonCancel = "Annuler"
-        Affiche(6, -1, "CmdCancel")
-
         Dim Textes As New List(Of String)
-        For Each Nom As String In {"Label1", "EvvotroPluginInfos", "ByCompany", "RunningUnder", "CurrentPart", "CmdOk", "CmdCancel"}
-            Textes.Add(Dialogue.Controls.Find(Nom, True)(0).Text)
-        Next
+        Dim Titre As String = Nothing
+        Dim NbEntrees As Integer
+        Affiche(6, -1, "CmdCancel", Sub()
+                                         For Each Nom As String In {"Label1", "EvvotroPluginInfos", "ByCompany", "RunningUnder", "CurrentPart", "CmdOk", "CmdCancel"}
+                                             Textes.Add(Dialogue.Controls.Find(Nom, True)(0).Text)
+                                         Next
+                                         Titre = Dialogue.Text
+                                         NbEntrees = CType(Dialogue.Controls("ChoixLangue"), ComboBox).Items.Count
+                                     End Sub)
+
         Assert.Equal({"Langue", "Infos", "Société", "Hôte", "Pièce", "Valider", "Annuler"}, Textes)
-        Assert.Equal("Options", Dialogue.Text)
-        Assert.Equal(6, CType(Dialogue.Controls("ChoixLangue"), ComboBox).Items.Count)
+        Assert.Equal("Options", Titre)
+        Assert.Equal(6, NbEntrees)
         Assert.Equal(4, EntreeInitiale)
     End Sub
 
