@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Choix_Evvotro_Fic
-#Region "Code generΘ par le Concepteur Windows Form "
+#Region "Code generé par le Concepteur Windows Form "
 	Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 	Friend WithEvents Check1 As System.Windows.Forms.CheckBox
 	Friend WithEvents OpenFile As System.Windows.Forms.PictureBox
@@ -13,14 +13,14 @@ Partial Class Choix_Evvotro_Fic
 	Friend WithEvents _Picture2_1 As System.Windows.Forms.PictureBox
 	Friend WithEvents _Picture2_0 As System.Windows.Forms.PictureBox
 	Friend WithEvents Line1 As System.Windows.Forms.Label
-    'UserControl1 de remplacement Ω l'aide du Concepteur Windows Form.
+    'UserControl1 de remplacement à l'aide du Concepteur Windows Form.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New()
         MyBase.New()
         'Cet appel est requis par le Concepteur Windows Form.
         InitializeComponent()
     End Sub
-    'UserControl1 remplace la mΘthode Dispose pour nettoyer la liste des composants.
+    'UserControl1 remplace la méthode Dispose pour nettoyer la liste des composants.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
@@ -36,9 +36,9 @@ Partial Class Choix_Evvotro_Fic
     'Requise par le Concepteur Windows Form
     Private components As System.ComponentModel.IContainer
 
-    'REMARQUE : la procΘdure suivante est requise par le Concepteur Windows Form
-    'Elle peut Ω Ωtre modifiΘe Ω l'aide du Concepteur Windows Form.  
-    'Ne la modifiez pas l'aide de l'Θditeur de code.
+    'REMARQUE : la procédure suivante est requise par le Concepteur Windows Form
+    'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
+    'Ne la modifiez pas l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container

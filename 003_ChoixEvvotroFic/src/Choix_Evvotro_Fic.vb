@@ -109,27 +109,26 @@ Public Class Choix_Evvotro_Fic
 
     'Retire l'extension d'un nom de fichier
     Private Function EnleveExtension(ByRef NomFichier As String) As String
-        Dim AncArrΘt As Short
-        AncArrΘt = 1
+        Dim AncArret As Short
+        AncArret = 1
         Dim NomFic As String
-        ' Scans from the end for the last "."; AncArrΘt counts from the end. Example:
+        ' Scans from the end for the last "."; AncArret counts from the end. Example:
         ' "rapport.evvotro" (11) finds the dot at 4 and keeps Mid(1, 7) = "rapport".
-        For AncArrΘt = 1 To Len(NomFichier)
-            If Mid(NomFichier, Len(NomFichier) - (AncArrΘt - 1), 1) = "." Then Exit For
-        Next AncArrΘt
+        For AncArret = 1 To Len(NomFichier)
+            If Mid(NomFichier, Len(NomFichier) - (AncArret - 1), 1) = "." Then Exit For
+        Next AncArret
         ' No dot: the loop ends at Len + 1, reset to 0 so the whole name is kept. Empty input
         ' returns empty.
-        If AncArrΘt > Len(NomFichier) Then AncArrΘt = 0
+        If AncArret > Len(NomFichier) Then AncArret = 0
 
-        NomFic = Mid(NomFichier, 1, ((Len(NomFichier)) - AncArrΘt))
+        NomFic = Mid(NomFichier, 1, ((Len(NomFichier)) - AncArret))
         EnleveExtension = NomFic
     End Function
 
-    'Permet de choisir un fichier de mise ΩJour 
+    'Permet de choisir un fichier de mise à jour 
     Private Sub OpenFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OpenFile.Click
         With CommonDialog1Open
-            Dim FicVide As String = vbNullString
-            .FileName = FicVide
+            .FileName = vbNullString
             .Filter = m_FilterUpdateFile
             .ShowDialog()
             Text2.Text = .FileName
@@ -146,7 +145,7 @@ Public Class Choix_Evvotro_Fic
         End If
     End Sub
 
-    'Permet de choisir le fichier Ω sauver/sortir
+    'Permet de choisir le fichier à sauver/sortir
     Private Sub SaveFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SaveFile.Click
         Dim FicVide As String = vbNullString
         ' The default name is offered without extension so the dialog filter supplies it.
@@ -154,7 +153,7 @@ Public Class Choix_Evvotro_Fic
             FicVide = EnleveExtension(m_FicDefaut)
         End If
 
-        'saisie du nom de fichier EVVOTRO Ω crΘer
+        'saisie du nom de fichier EVVOTRO à créer
         With CommonDialog1Save
             .FileName = FicVide
             .Filter = m_FilterOutFile
@@ -164,7 +163,7 @@ Public Class Choix_Evvotro_Fic
             m_SaveEvvotroFileName = .FileName
         End With
 
-        'vΘrifie que l'extension saisie est correct (si non Ω la fin du fichier)
+        'vérifie que l'extension saisie est correct (si non à la fin du fichier)
         If UCase(Me.m_SaveEvvotroFileName).EndsWith("TOPGMI") = False And UCase(Me.m_SaveEvvotroFileName).EndsWith("EVVOTRO") = False Then
             Me.m_SaveEvvotroFileName = vbNullString
             Me.Text1.Text = vbNullString
@@ -172,7 +171,7 @@ Public Class Choix_Evvotro_Fic
         End If
 
     End Sub
-    'Permets d'activer le bouton ok si les champs nΘcessaires sont renseignΘs
+    'Permets d'activer le bouton ok si les champs nécessaires sont renseignés
     Private Sub VerifEtatTextes()
         ' With the option unchecked only the output file is required. Checked, both files are.
         If (Check1.CheckState = System.Windows.Forms.CheckState.Unchecked) Then
@@ -196,7 +195,7 @@ Public Class Choix_Evvotro_Fic
         End If
     End Sub
 
-    'Fonction de vΘrification de donnΘes fichier (extension)
+    'Fonction de vérification de données fichier (extension)
     Private Sub DetermineTypeTraitement()
         Dim FicExt As String = "EVVOTRO"
         Dim FicExt2 As String = "TOPGMI"
