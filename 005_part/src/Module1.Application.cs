@@ -65,6 +65,6 @@ internal unsafe partial class Module1
 	internal static unsafe void LanceApplication(Sw_To_EvvotroApp* e)
 	{
 		// Runs the dialog's message loop on the calling thread and blocks until the dialog closes.
-		Application.Run((Form)(new sw_to_evvotro.Sw_To_Evvotro_Dlg()));
+		Application.Run(new sw_to_evvotro.Sw_To_Evvotro_Dlg());
 	}
 }

@@ -452,9 +452,7 @@ internal unsafe partial class Module1
 	/// </summary>
 	internal static void WriteBool([MarshalAs(UnmanagedType.U1)] bool Bval, StreamWriter EvvotroWriter)
 	{
-		bool BoolRef = true;
-
-		if ((Bval == BoolRef))
+		if (Bval)
 		{
 			WriteLineTofile("BT", EvvotroWriter);
 		}
